@@ -50,6 +50,7 @@ Public Class RenvenixLabelVertical
             For i_aux = mvarAnchoSombra To 0 Step -1
                 sb = New SolidBrush(Color.Black)
                 e.Graphics.DrawString(mvarLabelText, mvarFuente, sb, mvarPosVertical - i_aux, mvarPosHorizontal + i_aux)
+                sb.Dispose()
             Next
         End If
 
@@ -115,9 +116,8 @@ Public Class RenvenixLabelVertical
             Return (mvarPosHorizontal)
         End Get
         Set(ByVal value As Long)
-            ' Unlike Text, Font, ColorLetra and AnchoSombra, the two position setters request no
-            ' repaint, so a new position shows on the next paint.
             mvarPosHorizontal = value
+            MyBase.Invalidate()
         End Set
     End Property
 
@@ -128,6 +128,7 @@ Public Class RenvenixLabelVertical
         End Get
         Set(ByVal value As Long)
             mvarPosVertical = value
+            MyBase.Invalidate()
         End Set
     End Property
 
