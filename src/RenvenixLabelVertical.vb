@@ -47,11 +47,11 @@ Public Class RenvenixLabelVertical
             ' Shadow copies step from AnchoSombra down to 0, each offset i down and i right on
             ' screen. For AnchoSombra 3, four black copies are drawn at 3, 2, 1 and 0, and the
             ' text is drawn over the last one.
+            sb = New SolidBrush(Color.Black)
             For i_aux = mvarAnchoSombra To 0 Step -1
-                sb = New SolidBrush(Color.Black)
                 e.Graphics.DrawString(mvarLabelText, mvarFuente, sb, mvarPosVertical - i_aux, mvarPosHorizontal + i_aux)
-                sb.Dispose()
             Next
+            sb.Dispose()
         End If
 
         ' PosVertical moves the text along the control's length and PosHorizontal across its
