@@ -27,19 +27,10 @@ Public Class RenvenixLabelVertical
     ''' </summary>
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         MyBase.OnPaint(e)
-        Dim d_limite As Decimal
-        Dim d_contador As Decimal
         Dim i_aux As Integer
         Dim sb As SolidBrush
 
-        d_limite = Size.Width
-        d_contador = Size.Height
-
-        Dim fVerticalOffset As Decimal = 0
-        Dim fHorizontalOffset As Decimal = d_contador
-
-
-        e.Graphics.TranslateTransform(fVerticalOffset, fHorizontalOffset)
+        e.Graphics.TranslateTransform(0, Size.Height)
         e.Graphics.RotateTransform(270)
 
         ' ver si tiene sombra
