@@ -54,7 +54,7 @@ Public Class RenvenixLabelVertical
     ''' <summary>
     ''' Repaint on resize because the drawing origin depends on Height.
     ''' </summary>
-    Private Sub VTextBox_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub RenvenixLabelVertical_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         MyBase.Invalidate()
     End Sub
 
